@@ -1,0 +1,85 @@
+Imports System.Web.Http
+Imports System.Configuration
+Imports System.IO
+
+Public Class DocsController
+	Inherits System.Web.Http.ApiController
+
+	' GET: api/Docs
+	Public Function GetValues() As IEnumerable(Of String)
+		Return New String() {"value1", "value2"}
+	End Function
+
+	' GET: api/Docs/5
+	Public Function GetValue(nombre As String) As ResponseCDR
+		Dim response As New ResponseCDR
+		Dim PathFile As String = ConfigurationManager.AppSettings("PathFile")
+		' "F001-1" becomes "R-F001-1.xml".
+		Dim nombreCDR As String = "R-" & nombre & ".xml"
+		Dim pathXml As String
+		Dim pathCdr As String
+		' Text before the first hyphen is the folder: "F001-1" reads from PathFile &
+		' "F001/ENVIOS/F001-1.xml".
+		Dim pdocs = Split(nombre, "-")
+		Dim pDocuemnto As String = pdocs(0)
+		pathXml = PathFile & pDocuemnto & "/ENVIOS/" & nombre & ".xml"
+		pathCdr = PathFile & pDocuemnto & "/CDR/" & nombreCDR
+		Dim pathLog As String = PathFile & pDocuemnto & "/LOG/log_" & nombre & ".txt"
+
+		Try
+
+			response.Nombre = nombre
+			' Names with characters invalid in file names, or any path resolving outside
+			' PathFile, get placeholders and no file is read.
+			If (nombre IsNot Nothing AndAlso nombre.IndexOfAny(Path.GetInvalidFileNameChars()) >= 0) _
+				OrElse Not RutaDentroDe(PathFile, pathLog) _
+				OrElse Not RutaDentroDe(PathFile, pathXml) _
+				OrElse Not RutaDentroDe(PathFile, pathCdr) Then
+				response.Xml = ""
+				response.XmlCdr = ""
+				response.Historial = "No existe Historial"
+				Return response
+			End If
+			Dim xmlC As String
+			' A missing log throws to the outer catch, which blanks Xml too, even when the XML
+			' file exists.
+			Dim stringFilehistorial = My.Computer.FileSystem.ReadAllText(pathLog)
+			response.Historial = stringFilehistorial
+
+			'Obtener el XML(file)
+			Dim stringFileXML = My.Computer.FileSystem.ReadAllText(pathXml)
+			response.Xml = stringFileXML
+
+			' A failed status query or a missing CDR keeps Xml and Historial; only XmlCdr gets
+			' the placeholder.
+			Try
+				Dim EstadoCPe As New GarnoTia2100ConsultaTest.GarnoTia2100ServicioConsultaSoapClient
+				response.EstadoCPE = EstadoCPe.MEstadoDocumento(nombre)
+
+				xmlC = My.Computer.FileSystem.ReadAllText(pathCdr)
+				response.XmlCdr = xmlC
+
+				Return response
+
+			Catch ex As Exception
+				response.XmlCdr = "No existe CDR"
+			End Try
+			Return response
+
+		Catch ex As Exception
+			response.Nombre = nombre
+			response.Xml = ""
+			response.XmlCdr = ""
+			response.Historial = "No existe Historial"
+			Return response
+		End Try
+
+	End Function
+
+	Private Shared Function RutaDentroDe(basePath As String, filePath As String) As Boolean
+		Dim baseFull As String = Path.GetFullPath(If(String.IsNullOrEmpty(basePath), ".", basePath))
+		Dim fileFull As String = Path.GetFullPath(filePath)
+		Return fileFull.StartsWith(baseFull, StringComparison.OrdinalIgnoreCase)
+	End Function
+
+End Class

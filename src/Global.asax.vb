@@ -1,0 +1,21 @@
+Imports System.Web.Http
+Imports System.Web.Mvc
+Imports System.Web.Optimization
+Imports System.Web.Routing
+
+Public Class WebApiApplication
+	Inherits System.Web.HttpApplication
+
+	''' <summary>
+	''' Runs once at application start; Web API configuration is registered before MVC filters,
+	''' routes and bundles.
+	''' </summary>
+	Protected Sub Application_Start()
+		AreaRegistration.RegisterAllAreas()
+
+		GlobalConfiguration.Configure(AddressOf WebApiConfig.Register)
+		FilterConfig.RegisterGlobalFilters(GlobalFilters.Filters)
+		RouteConfig.RegisterRoutes(RouteTable.Routes)
+		BundleConfig.RegisterBundles(BundleTable.Bundles)
+	End Sub
+End Class
