@@ -38,7 +38,7 @@ Public Class SitioTests
 
     <Fact>
     Public Async Function SinHistorialOFueraDePathFileDevuelveMarcadores() As Task
-        Documento("PRUEBA-2", xml:=True, log:=False, cdr:=True, estado:="ACEPTADO")
+        Documento("PRUEBA-2", xml:=True, log:=False, cdr:=True, estado:=Nothing)
         Escribir("../ENVIOS/..-1.xml", "<xml/>")
         Escribir("../LOG/log_..-1.txt", "log")
         For Each nombre In {"PRUEBA-2", "..-1"}

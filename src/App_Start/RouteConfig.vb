@@ -1,7 +1,5 @@
 Public Module RouteConfig
 	Public Sub RegisterRoutes(ByVal routes As RouteCollection)
-		routes.IgnoreRoute("{resource}.axd/{*pathInfo}")
-
 		routes.MapRoute(
 			name:="Default",
 			url:="{controller}/{action}/{id}",
