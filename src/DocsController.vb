@@ -50,11 +50,17 @@ Public Class DocsController
 			Dim stringFileXML = My.Computer.FileSystem.ReadAllText(pathXml)
 			response.Xml = stringFileXML
 
-			' A failed status query or a missing CDR keeps Xml and Historial; only XmlCdr gets
-			' the placeholder.
+			' A failed status query puts its error in EstadoCPE and the CDR is still read; a
+			' missing CDR keeps Xml and Historial, only XmlCdr gets the placeholder.
 			Try
 				Dim EstadoCPe As New GarnoTia2100ConsultaTest.GarnoTia2100ServicioConsultaSoapClient
-				response.EstadoCPE = EstadoCPe.MEstadoDocumento(nombre)
+				Try
+					response.EstadoCPE = EstadoCPe.MEstadoDocumento(nombre)
+					EstadoCPe.Close()
+				Catch ex As Exception
+					EstadoCPe.Abort()
+					response.EstadoCPE = ex.Message
+				End Try
 
 				xmlC = My.Computer.FileSystem.ReadAllText(pathCdr)
 				response.XmlCdr = xmlC

@@ -50,15 +50,18 @@ Public Class SitioTests
     End Function
 
     <Fact>
-    Public Async Function SinCdrOEstadoDesconocidoGuardaXmlEHistorial() As Task
+    Public Async Function SinCdrOEstadoDesconocidoGuardaLoDemas() As Task
         Documento("PRUEBA-3", xml:=True, log:=True, cdr:=False, estado:="ACEPTADO")
         Documento("PRUEBA-4", xml:=True, log:=True, cdr:=True, estado:=Nothing)
         For Each nombre In {"PRUEBA-3", "PRUEBA-4"}
             Dim r = Await Pedir(nombre)
             Assert.Equal("<xml>" & nombre & "</xml>", r("Xml"))
             Assert.Equal("log " & nombre, r("Historial"))
-            Assert.Equal("No existe CDR", r("XmlCdr"))
         Next
+        Assert.Equal("No existe CDR", (Await Pedir("PRUEBA-3"))("XmlCdr"))
+        Dim sinEstado = Await Pedir("PRUEBA-4")
+        Assert.Equal("<cdr>PRUEBA-4</cdr>", sinEstado("XmlCdr"))
+        Assert.Contains("PRUEBA-4", sinEstado("EstadoCPE"))
     End Function
 
     Private Async Function Pedir(nombre As String) As Task(Of Dictionary(Of String, String))
