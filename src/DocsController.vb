@@ -20,11 +20,10 @@ Public Class DocsController
 		Dim pathCdr As String
 		' Text before the first hyphen is the folder: "F001-1" reads from PathFile &
 		' "F001/ENVIOS/F001-1.xml".
-		Dim pdocs = Split(nombre, "-")
-		Dim pDocuemnto As String = pdocs(0)
-		pathXml = PathFile & pDocuemnto & "/ENVIOS/" & nombre & ".xml"
-		pathCdr = PathFile & pDocuemnto & "/CDR/" & nombreCDR
-		Dim pathLog As String = PathFile & pDocuemnto & "/LOG/log_" & nombre & ".txt"
+		Dim pDocumento As String = Split(nombre, "-")(0)
+		pathXml = PathFile & pDocumento & "/ENVIOS/" & nombre & ".xml"
+		pathCdr = PathFile & pDocumento & "/CDR/" & nombreCDR
+		Dim pathLog As String = PathFile & pDocumento & "/LOG/log_" & nombre & ".txt"
 
 		Try
 
@@ -40,15 +39,12 @@ Public Class DocsController
 				response.Historial = "No existe Historial"
 				Return response
 			End If
-			Dim xmlC As String
 			' A missing log throws to the outer catch, which blanks Xml too, even when the XML
 			' file exists.
-			Dim stringFilehistorial = My.Computer.FileSystem.ReadAllText(pathLog)
-			response.Historial = stringFilehistorial
+			response.Historial = My.Computer.FileSystem.ReadAllText(pathLog)
 
 			'Obtener el XML(file)
-			Dim stringFileXML = My.Computer.FileSystem.ReadAllText(pathXml)
-			response.Xml = stringFileXML
+			response.Xml = My.Computer.FileSystem.ReadAllText(pathXml)
 
 			' A failed status query puts its error in EstadoCPE and the CDR is still read; a
 			' missing CDR keeps Xml and Historial, only XmlCdr gets the placeholder.
@@ -62,8 +58,7 @@ Public Class DocsController
 					response.EstadoCPE = ex.Message
 				End Try
 
-				xmlC = My.Computer.FileSystem.ReadAllText(pathCdr)
-				response.XmlCdr = xmlC
+				response.XmlCdr = My.Computer.FileSystem.ReadAllText(pathCdr)
 
 				Return response
 
